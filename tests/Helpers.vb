@@ -3,8 +3,7 @@
 ''' <summary>Starts GDI+, then WinForms, as Program.Main does, before a test shows a form.</summary>
 Public MustInherit Class DisplayTest
     Shared Sub New()
-        Dim gdiPlusStarted = SystemFonts.DefaultFont
-        Threading.Thread.Sleep(100)
+        Program.StartGdiPlus()
         Application.DoEvents()
     End Sub
 End Class
@@ -30,9 +29,10 @@ Friend Module TestDb
         Using conn As New Npgsql.NpgsqlConnection(ConnectionString)
             conn.Open()
             For Each entry In entries
+                Dim fields = entry.Split("|"c)
                 Dim cmd As New Npgsql.NpgsqlCommand("INSERT INTO OperateRecord (A02_cComputer, A03_cUserName, A04_cTime, A05_cOperate) VALUES ('PC1', @user, @time, '登录')", conn)
-                cmd.Parameters.AddWithValue("user", entry.Split("|"c)(0))
-                cmd.Parameters.AddWithValue("time", entry.Split("|"c)(1))
+                cmd.Parameters.AddWithValue("user", fields(0))
+                cmd.Parameters.AddWithValue("time", fields(1))
                 cmd.ExecuteNonQuery()
             Next
         End Using
