@@ -11,7 +11,9 @@ dpkg -s $pkgs >/dev/null 2>&1 || {
   apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q --no-install-recommends $pkgs
 }
 cluster=$(pg_lsclusters -h | awk '{ print $1, $2; exit }')
-pg_ctlcluster $cluster status >/dev/null || pg_ctlcluster $cluster start
+# A pid file left by a server that no longer runs can make "status" say running: ask the server itself.
+for try in $(seq 30); do pg_isready -q && break; pg_ctlcluster $cluster start || sleep 1; done
+pg_isready -q
 sql() { su postgres -c "psql -tAc \"$1\""; }
 [ "$(sql "SELECT 1 FROM pg_roles WHERE rolname = 'operaterecord'")" = 1 ] ||
   sql "CREATE ROLE operaterecord LOGIN PASSWORD 'operaterecord'"
@@ -19,6 +21,6 @@ for db in operaterecord operaterecord_test; do
   [ "$(sql "SELECT 1 FROM pg_database WHERE datname = '$db'")" = 1 ] || su postgres -c "createdb -O operaterecord $db"
   PGPASSWORD=operaterecord PGOPTIONS='-c client_min_messages=warning' psql -q -h localhost -U operaterecord -d $db -f src/schema.sql
 done
-pgrep -x cupsd >/dev/null || /usr/sbin/cupsd
+lpstat -r | grep -qx "scheduler is running" || /usr/sbin/cupsd
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
 lpadmin -d PDF
