@@ -60,10 +60,10 @@ Friend Class Info
     Public Shared PN As New PropertyName(True)
     Public Shared PM As New PropertyName(False)
     ''' <summary>
-    ''' Each Info carries a PropertyNuke over itself, and its setters write straight into that Info.
+    ''' Each Info carries a PropertyValue over itself, and its setters write straight into that Info.
     ''' </summary>
-    Public Nuke As New PropertyNuke(Me)
-    Public Class PropertyNuke
+    Public Value As New PropertyValue(Me)
+    Public Class PropertyValue
         Private mdl As Info
         Friend Sub New(ByVal mdl As Info)
             Me.mdl = mdl

@@ -35,7 +35,7 @@ Friend Class Record
             Using dr = cmd.ExecuteReader
                 While dr.Read
                     Dim mdl As New Info
-                    With mdl.Nuke
+                    With mdl.Value
                         .A01_Id = dr.GetInt32(0)
                         .A02_cComputer = dr.GetString(1)
                         .A03_cUserName = dr.GetString(2)
