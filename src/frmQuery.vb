@@ -17,14 +17,13 @@ Friend Class frmQuery
     ''' Checks only that both dates are filled, not that they parse or are in order.
     ''' </summary>
     Public Function CheckData(ByVal bShowMsg As Boolean) As Boolean
-        Dim bo As Boolean = True
         If txtDate1.Text = "" Or txtDate2.Text = "" Then
             If bShowMsg Then
                 Common.Debug.myMsg("期间必填", "提示")
             End If
             Return False
         End If
-        Return bo
+        Return True
     End Function
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
