@@ -160,7 +160,7 @@ Friend Class Info
 #End Region
 End Class
 ''' <summary>
-''' getTable casts this to IList, which Collection(Of Info) implements.
+''' getTable hands this to toTable as an IList, which Collection(Of Info) implements.
 ''' </summary>
 Friend Class InfoCollection
     Inherits ObjectModel.Collection(Of Info)

@@ -64,7 +64,7 @@ Friend Class frmOperateRecord
     ''' them match the grid bindings and the print and export headers.
     ''' </summary>
     Private Function getTable(ByVal mdls As InfoCollection) As DataTable
-        Dim nt As DataTable = Common.ConvertData.toTable(CType(mdls, IList), GetType(Info))
+        Dim nt As DataTable = Common.ConvertData.toTable(mdls, GetType(Info))
         With nt
             .Columns(Info.PN.A01_Id).ColumnName = Info.PM.A01_Id
             .Columns(Info.PN.A02_cComputer).ColumnName = Info.PM.A02_cComputer
